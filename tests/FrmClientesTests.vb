@@ -1,6 +1,27 @@
+Imports System.IO
 Imports Xunit
 
+''' <summary>
+''' Each test runs on a database made afresh from Clientes.sql. The tests share that file, so they
+''' stay in this one class, which xunit runs one test at a time.
+''' </summary>
 Public Class FrmClientesTests
+
+    Private Shared ReadOnly strConexao As String = Configuration.ConfigurationSettings.AppSettings("strConexaoBD")
+
+    Public Sub New()
+        File.Delete("Clientes.db")
+        Dim bd As New AcessoBD
+        Dim conexao = bd.Cria_Conexao_OleDb(strConexao)
+        bd.cria_Comando_OleDb(conexao, File.ReadAllText("Clientes.sql")).ExecuteNonQuery()
+        conexao.Close()
+    End Sub
+
+    Private Shared Function Busca(ByVal nome As String) As Clientes
+        Busca = New Clientes
+        Busca.lista_Cliente(nome)
+        Assert.Equal("", Busca.mError & "")
+    End Function
 
     Private Shared Function NovoFormulario() As FrmClientes
         NovoFormulario = New FrmClientes
@@ -14,6 +35,89 @@ Public Class FrmClientesTests
             Assert.Equal("SP", form.cboEstado.Items(13))
             Assert.Equal(-1, form.cboEstado.SelectedIndex)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Pesquisar_FillsTheFieldsOfTheCustomerFound()
+        Dim cliente As New Clientes
+        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "ana@example.com")
+        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "bia@example.com")
+        Using form = NovoFormulario()
+            form.TxtNome.Text = "Bia"
+            form.BtnPesquisa.PerformClick()
+            Assert.Equal("2", form.TxtCodigo.Text)
+            Assert.Equal("Rua B, 2", form.TxtEndereco.Text)
+            Assert.Equal("4444-0000", form.TxtFone.Text)
+            Assert.Equal("Natal", form.TxtCidade.Text)
+            Assert.Equal("RN", form.cboEstado.Text)
+            Assert.Equal("bia@example.com", form.txtEmail.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RelacaoDeClientes_ShowsEveryCustomer()
+        Dim cliente As New Clientes
+        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "")
+        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "")
+        Using form = NovoFormulario()
+            form.TabControl1.SelectedTab = form.TabPage2
+            form.BtnClientes.PerformClick()
+            Dim lista As DataSet = form.GridClientes.DataSource
+            Assert.Equal(2, lista.Tables(0).Rows.Count)
+            Assert.Equal("Bia", lista.Tables(0).Rows(1)("Nome"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncluirNovoCliente_StoresAllSixFields()
+        Dim novo As New Clientes
+        novo.incluirNovoCliente("Caio", "Rua C, 3", "Belém", "MA", "5555-0000", "caio@example.com")
+        Assert.Equal("", novo.mError & "")
+        Dim cliente = Busca("Caio")
+        Assert.Equal(1, cliente.Codigo)
+        Assert.Equal({"Caio", "Rua C, 3", "Belém", "MA", "5555-0000", "caio@example.com"},
+                     {cliente.Nome, cliente.Endereco, cliente.Cidade, cliente.Estado, cliente.Telefone, cliente.Email})
+    End Sub
+
+    <Fact>
+    Public Sub AtualizaCliente_ChangesEveryFieldOfThatCustomerOnly()
+        Dim cliente As New Clientes
+        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "ana@example.com")
+        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "bia@example.com")
+        cliente.atualizaCliente(1, "Ana Maria", "Rua D, 4", "Salvador", "BA", "6666-0000", "anamaria@example.com")
+        Assert.Equal("", cliente.mError & "")
+        Dim mudado = Busca("Ana Maria")
+        Assert.Equal(1, mudado.Codigo)
+        Assert.Equal({"Rua D, 4", "Salvador", "BA", "6666-0000"},
+                     {mudado.Endereco, mudado.Cidade, mudado.Estado, mudado.Telefone})
+        Assert.Equal("Natal", Busca("Bia").Cidade)
+    End Sub
+
+    <Fact>
+    Public Sub ExcluirCliente_DeletesThatCustomerOnly()
+        Dim cliente As New Clientes
+        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "")
+        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "")
+        cliente.excluirCliente(1)
+        Assert.Equal("", cliente.mError & "")
+        Assert.Equal(0, Busca("Ana").Codigo)
+        Assert.Equal(2, Busca("Bia").Codigo)
+    End Sub
+
+    <Fact>
+    Public Sub EveryMethod_RecordsTheErrorWithoutThrowing_WhenTheTableIsMissing()
+        File.Delete("Clientes.db")
+        Dim metodos As New List(Of Action(Of Clientes)) From {
+            Sub(c) c.lista_Cliente("Ana"),
+            Sub(c) Assert.Null(c.lista_Todos_Clientes()),
+            Sub(c) c.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", ""),
+            Sub(c) c.atualizaCliente(1, "Ana", "Rua A, 1", "Recife", "PE", "3333-0000", ""),
+            Sub(c) c.excluirCliente(1)}
+        For Each metodo In metodos
+            Dim cliente As New Clientes
+            metodo(cliente)
+            Assert.Contains("Cliente", cliente.mError)
+        Next
     End Sub
 
 End Class

@@ -74,7 +74,7 @@ Public Class FrmClientes
         End Try
     End Sub
 
-    Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
         End
     End Sub
 

@@ -223,9 +223,9 @@ Public Class Clientes
         Dim strConexaoOleDb As String
         Dim strSQL As String
         strConexaoOleDb = ConfigurationSettings.AppSettings("strConexaoBD")
-        ' The ? markers are bound by position: the five text values first, then Codigo for the
+        ' The ? markers are bound by position: the six text values first, then Codigo for the
         ' WHERE clause.
-        strSQL = "UPDATE Cliente SET Nome=?, Endereco=?, Cidade=?, Estado=?, Telefone=? WHERE Codigo=?"
+        strSQL = "UPDATE Cliente SET Nome=?, Endereco=?, Cidade=?, Estado=?, Telefone=?, Email=? WHERE Codigo=?"
 
         Try
             conexaoOleDb = Cria_Conexao_OleDb(strConexaoOleDb)
@@ -247,6 +247,9 @@ Public Class Clientes
 
             comandoOleDb.Parameters.Add(New OleDbParameter("@Telefone", OleDbType.VarChar, 50))
             comandoOleDb.Parameters("@Telefone").Value = If(ClienteTelefone, "")
+
+            comandoOleDb.Parameters.Add(New OleDbParameter("@Email", OleDbType.VarChar, 100))
+            comandoOleDb.Parameters("@Email").Value = If(ClienteEmail, "")
 
             comandoOleDb.Parameters.Add(New OleDbParameter("@Codigo", OleDbType.Integer))
             comandoOleDb.Parameters("@Codigo").Value = Codigo

@@ -88,9 +88,9 @@ Public Class FrmClientesTests
         Assert.Equal("", cliente.mError & "")
         Dim mudado = Busca("Ana Maria")
         Assert.Equal(1, mudado.Codigo)
-        Assert.Equal({"Rua D, 4", "Salvador", "BA", "6666-0000"},
-                     {mudado.Endereco, mudado.Cidade, mudado.Estado, mudado.Telefone})
-        Assert.Equal("Natal", Busca("Bia").Cidade)
+        Assert.Equal({"Rua D, 4", "Salvador", "BA", "6666-0000", "anamaria@example.com"},
+                     {mudado.Endereco, mudado.Cidade, mudado.Estado, mudado.Telefone, mudado.Email})
+        Assert.Equal("bia@example.com", Busca("Bia").Email)
     End Sub
 
     <Fact>

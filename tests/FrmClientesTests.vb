@@ -23,6 +23,13 @@ Public Class FrmClientesTests
         Assert.Equal("", Busca.mError & "")
     End Function
 
+    ''' <summary>Inserts Ana (code 1) and Bia (code 2).</summary>
+    Private Shared Function IncluiAnaEBia() As Clientes
+        IncluiAnaEBia = New Clientes
+        IncluiAnaEBia.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "ana@example.com")
+        IncluiAnaEBia.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "bia@example.com")
+    End Function
+
     Private Shared Function NovoFormulario() As FrmClientes
         NovoFormulario = New FrmClientes
         NovoFormulario.Show()
@@ -39,9 +46,7 @@ Public Class FrmClientesTests
 
     <Fact>
     Public Sub Pesquisar_FillsTheFieldsOfTheCustomerFound()
-        Dim cliente As New Clientes
-        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "ana@example.com")
-        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "bia@example.com")
+        Dim cliente = IncluiAnaEBia()
         Using form = NovoFormulario()
             form.TxtNome.Text = "Bia"
             form.BtnPesquisa.PerformClick()
@@ -56,9 +61,7 @@ Public Class FrmClientesTests
 
     <Fact>
     Public Sub RelacaoDeClientes_ShowsEveryCustomer()
-        Dim cliente As New Clientes
-        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "")
-        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "")
+        Dim cliente = IncluiAnaEBia()
         Using form = NovoFormulario()
             form.TabControl1.SelectedTab = form.TabPage2
             form.BtnClientes.PerformClick()
@@ -81,9 +84,7 @@ Public Class FrmClientesTests
 
     <Fact>
     Public Sub AtualizaCliente_ChangesEveryFieldOfThatCustomerOnly()
-        Dim cliente As New Clientes
-        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "ana@example.com")
-        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "bia@example.com")
+        Dim cliente = IncluiAnaEBia()
         cliente.atualizaCliente(1, "Ana Maria", "Rua D, 4", "Salvador", "BA", "6666-0000", "anamaria@example.com")
         Assert.Equal("", cliente.mError & "")
         Dim mudado = Busca("Ana Maria")
@@ -95,9 +96,7 @@ Public Class FrmClientesTests
 
     <Fact>
     Public Sub ExcluirCliente_DeletesThatCustomerOnly()
-        Dim cliente As New Clientes
-        cliente.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "")
-        cliente.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "")
+        Dim cliente = IncluiAnaEBia()
         cliente.excluirCliente(1)
         Assert.Equal("", cliente.mError & "")
         Assert.Equal(0, Busca("Ana").Codigo)

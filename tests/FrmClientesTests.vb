@@ -46,7 +46,7 @@ Public Class FrmClientesTests
 
     <Fact>
     Public Sub Pesquisar_FillsTheFieldsOfTheCustomerFound()
-        Dim cliente = IncluiAnaEBia()
+        IncluiAnaEBia()
         Using form = NovoFormulario()
             form.TxtNome.Text = "Bia"
             form.BtnPesquisa.PerformClick()
@@ -61,7 +61,7 @@ Public Class FrmClientesTests
 
     <Fact>
     Public Sub RelacaoDeClientes_ShowsEveryCustomer()
-        Dim cliente = IncluiAnaEBia()
+        IncluiAnaEBia()
         Using form = NovoFormulario()
             form.TabControl1.SelectedTab = form.TabPage2
             form.BtnClientes.PerformClick()

@@ -150,9 +150,9 @@ Public Class Clientes
             mErro = ex.ToString
             ' Close runs again after the Try block, and closing a connection that is already
             ' closed does nothing.
-            conexaoOleDb.Close()
+            conexaoOleDb?.Close()
         End Try
-        conexaoOleDb.Close()
+        conexaoOleDb?.Close()
     End Sub
 
     ''' <summary>
@@ -172,7 +172,7 @@ Public Class Clientes
             Return dsOleDb
         Catch ex As Exception
             mErro = ex.ToString
-            conexaoOleDb.Close()
+            conexaoOleDb?.Close()
         End Try
         Exit Function
     End Function
@@ -214,7 +214,7 @@ Public Class Clientes
 
         Catch ex As Exception
             mErro = ex.ToString
-            conexaoOleDb.Close()
+            conexaoOleDb?.Close()
         End Try
         Exit Sub
     End Sub
@@ -260,7 +260,7 @@ Public Class Clientes
 
         Catch ex As Exception
             mErro = ex.ToString
-            conexaoOleDb.Close()
+            conexaoOleDb?.Close()
         End Try
     End Sub
 
@@ -282,7 +282,7 @@ Public Class Clientes
 
         Catch ex As Exception
             mErro = ex.ToString
-            conexaoOleDb.Close()
+            conexaoOleDb?.Close()
         End Try
     End Sub
 

@@ -103,20 +103,31 @@ Public Class FrmClientesTests
         Assert.Equal(2, Busca("Bia").Codigo)
     End Sub
 
-    <Fact>
-    Public Sub EveryMethod_RecordsTheErrorWithoutThrowing_WhenTheTableIsMissing()
+    ''' <summary>
+    ''' Without the table the SQL fails; with a folder in the database's place the connection does not
+    ''' open, and no connection is left to close.
+    ''' </summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub EveryMethod_RecordsTheErrorWithoutThrowing(ByVal bancoEhPasta As Boolean)
         File.Delete("Clientes.db")
+        If bancoEhPasta Then Directory.CreateDirectory("Clientes.db")
         Dim metodos As New List(Of Action(Of Clientes)) From {
             Sub(c) c.lista_Cliente("Ana"),
             Sub(c) Assert.Null(c.lista_Todos_Clientes()),
             Sub(c) c.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", ""),
             Sub(c) c.atualizaCliente(1, "Ana", "Rua A, 1", "Recife", "PE", "3333-0000", ""),
             Sub(c) c.excluirCliente(1)}
-        For Each metodo In metodos
-            Dim cliente As New Clientes
-            metodo(cliente)
-            Assert.Contains("Cliente", cliente.mError)
-        Next
+        Try
+            For Each metodo In metodos
+                Dim cliente As New Clientes
+                metodo(cliente)
+                Assert.Contains("Cliente", cliente.mError)
+            Next
+        Finally
+            If bancoEhPasta Then Directory.Delete("Clientes.db")
+        End Try
     End Sub
 
 End Class

@@ -136,6 +136,11 @@ Public Class FrmClientes
 
                 anew.incluirNovoCliente(TxtNome.Text, TxtEndereco.Text, TxtCidade.Text, cboEstado.Text, TxtFone.Text, txtEmail.Text)
                 If anew.mError = "" Then
+                    ' Loads the new customer's code, so a later Save updates this customer
+                    ' instead of inserting it again.
+                    anew.lista_Cliente(TxtNome.Text)
+                    mCliCod = anew.Codigo
+                    TxtCodigo.Text = CStr(anew.Codigo)
                     MsgBox("Cliente incluído com sucesso !", MsgBoxStyle.Information, "Cadastro de Clientes!")
                 Else
                     MsgBox("Error ao incluir Cliente no Banco de Dados!" & vbCrLf & anew.mError, MsgBoxStyle.Information, "Cadastro de Clientes!")

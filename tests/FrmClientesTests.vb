@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
@@ -29,6 +30,15 @@ Public Class FrmClientesTests
         IncluiAnaEBia.incluirNovoCliente("Ana", "Rua A, 1", "Recife", "PE", "3333-0000", "ana@example.com")
         IncluiAnaEBia.incluirNovoCliente("Bia", "Rua B, 2", "Natal", "RN", "4444-0000", "bia@example.com")
     End Function
+
+    ''' <summary>Clicks the button and closes the message box that it shows.</summary>
+    Private Shared Sub ClicaEFechaMensagem(ByVal botao As Button)
+        Using relogio As New Timer With {.Interval = 200}
+            AddHandler relogio.Tick, Sub() Application.OpenForms(Application.OpenForms.Count - 1).Close()
+            relogio.Start()
+            botao.PerformClick()
+        End Using
+    End Sub
 
     Private Shared Function NovoFormulario() As FrmClientes
         NovoFormulario = New FrmClientes
@@ -80,6 +90,23 @@ Public Class FrmClientesTests
         Assert.Equal(1, cliente.Codigo)
         Assert.Equal({"Caio", "Rua C, 3", "Belém", "MA", "5555-0000", "caio@example.com"},
                      {cliente.Nome, cliente.Endereco, cliente.Cidade, cliente.Estado, cliente.Telefone, cliente.Email})
+    End Sub
+
+    <Fact>
+    Public Sub Salvar_AfterAnInsert_UpdatesThatCustomerInsteadOfInsertingAgain()
+        Using form = NovoFormulario()
+            form.TxtNome.Text = "Caio"
+            form.TxtEndereco.Text = "Rua C, 3"
+            form.TxtCidade.Text = "Olinda"
+            form.cboEstado.Text = "PE"
+            form.TxtFone.Text = "5555-0000"
+            ClicaEFechaMensagem(form.BtnSalvar)
+            form.TxtCidade.Text = "Recife"
+            ClicaEFechaMensagem(form.BtnSalvar)
+        End Using
+        Dim lista As DataSet = New Clientes().lista_Todos_Clientes()
+        Assert.Equal(1, lista.Tables(0).Rows.Count)
+        Assert.Equal("Recife", lista.Tables(0).Rows(0)("Cidade"))
     End Sub
 
     <Fact>

@@ -169,6 +169,7 @@ Public Class Clientes
             daOleDb = cria_DataAdapter_OleDb(conexaoOleDb, strSQL)
             comandoOleDb = cria_Comando_OleDb(conexaoOleDb, strSQL)
             dsOleDb = cria_DataSet_OleDb(daOleDb)
+            conexaoOleDb.Close()
             Return dsOleDb
         Catch ex As Exception
             mErro = ex.ToString

@@ -178,9 +178,9 @@ Public Class FrmClientes
     End Sub
 
     Private Sub txtNome_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtNome.KeyPress
-        ' Enter (character 13) moves to the next field. Handled stops the key from reaching
+        ' Enter moves to the next field. Handled stops the key from reaching
         ' the box.
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             '-- handle the keystroke
             e.Handled = True
             'Aceita o TAB
@@ -199,7 +199,7 @@ Public Class FrmClientes
     End Sub
 
     Private Sub TxtEndereco_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtEndereco.KeyPress
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             '-- handle the keystroke
             e.Handled = True
             'Aceita o TAB
@@ -208,7 +208,7 @@ Public Class FrmClientes
     End Sub
 
     Private Sub TxtFone_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtFone.KeyPress
-        If e.KeyChar = Convert.ToChar(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             '-- handle the keystroke
             e.Handled = True
             'Aceita o TAB

@@ -156,12 +156,7 @@ Public Class FrmClientes
         ' TxtCodigo is read-only, so a customer can be deleted only after a search has filled
         ' it.
         If TxtCodigo.Text <> "" Then
-            Dim msg As String
-            msg = CStr(MsgBox("Confirma a EXCLUSÃO deste cliente?", MsgBoxStyle.YesNo, "Cadastro de Clientes!"))
-
-            ' msg holds the result as numeric text, and this comparison converts it back to a
-            ' number.
-            If msg = MsgBoxResult.Yes Then
+            If MsgBox("Confirma a EXCLUSÃO deste cliente?", MsgBoxStyle.YesNo, "Cadastro de Clientes!") = MsgBoxResult.Yes Then
                 adelete.excluirCliente(CInt(TxtCodigo.Text))
                 If adelete.mError <> "" Then
                     MsgBox("Erro ao excluir o Cliente!" & vbCrLf & adelete.mError, MsgBoxStyle.Information, "Cadastro de Clientes!")

@@ -186,8 +186,8 @@ Public Class FrmClientes
     Private Sub FrmClientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The bound 16 gives 17 slots, matching the 17 codes. Adding a code means raising the
         ' bound too.
-        Dim teststr() As Object = New Object(16) {"AC", "AM", "BA", "CE", "DF", "ES", "GO", "MA", "MG", "MT", "MS", "PB", "PE", "SP", "RJ", "RN", "RS"}
-        cboEstado.DataSource = teststr
+        Dim estados() As Object = New Object(16) {"AC", "AM", "BA", "CE", "DF", "ES", "GO", "MA", "MG", "MT", "MS", "PB", "PE", "SP", "RJ", "RN", "RS"}
+        cboEstado.DataSource = estados
         ' Starts with no state selected. Otherwise binding would pick "AC" and the empty-state
         ' check on save would never fire.
         cboEstado.SelectedIndex = -1

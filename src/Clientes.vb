@@ -265,14 +265,13 @@ Public Class Clientes
         End Try
     End Sub
 
-    Public Sub excluirCliente(ByVal mCodigo As Integer)
+    Public Sub excluirCliente(ByVal Codigo As Integer)
         Dim strConexaoOleDb As String
         Dim strSQL As String
         strConexaoOleDb = ConfigurationSettings.AppSettings("strConexaoBD")
         ' Codigo is an Integer, so only its digits reach the SQL; for 42 the text ends in "WHERE
-        ' Codigo=42". Here mCodigo is the parameter, which hides the field of the same name, and
-        ' the field is left untouched.
-        strSQL = "DELETE FROM Cliente  WHERE Codigo=" & mCodigo & ""
+        ' Codigo=42".
+        strSQL = "DELETE FROM Cliente  WHERE Codigo=" & Codigo & ""
 
         Try
             conexaoOleDb = Cria_Conexao_OleDb(strConexaoOleDb)
